@@ -75,6 +75,7 @@ Public Class satinMain
                     setFontSize()
                 End If
             Loop
+            reader.Close()
         End If
 
         ' ....................................................................................................
