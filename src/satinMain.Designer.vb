@@ -211,6 +211,7 @@ Partial Class satinMain
         Me.ClientSize = New System.Drawing.Size(1242, 485)
         Me.Controls.Add(Me.logDataList)
         Me.Controls.Add(Me.ToolStrip1)
+        Me.KeyPreview = True
         Me.Name = "satinMain"
         Me.Text = "Satin Log Viewer"
         Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
