@@ -4,6 +4,7 @@ Public Class AppTests
     Implements IDisposable
 
     ReadOnly folder As String = NewFolder()
+    ReadOnly config As String = Path.Combine(folder, "satin-log-viewer-config.txt")
     Dim app As Process
 
     ' Starts the viewer with these arguments and waits for its window, named title, to have the focus.
@@ -31,7 +32,6 @@ Public Class AppTests
     End Sub
 
     Function ConfigReads(text As String) As Boolean
-        Dim config As String = Path.Combine(folder, "satin-log-viewer-config.txt")
         Return Eventually(Function() IO.File.Exists(config) AndAlso IO.File.ReadAllLines(config).FirstOrDefault() = text)
     End Function
 
@@ -64,7 +64,7 @@ Public Class AppTests
 
     <Fact>
     Public Sub FontSizeFromTheConfigIsSteppedAndSaved()
-        IO.File.WriteAllText(Path.Combine(folder, "satin-log-viewer-config.txt"), "FontSize = 20")
+        IO.File.WriteAllText(config, "FontSize = 20")
         StartOnLog()
         Xdo("key equal")
         Assert.True(ConfigReads("FontSize = 21"))
