@@ -152,29 +152,38 @@ Public Class satinMain
         Dim iter As Integer
 
         If fileChanged = True Then
-            Dim reader As New System.IO.StreamReader(logFileName)
-            ' go to the first line of change
-            For iter = 0 To lineNumber - 1
-                ' This skips the lineNumber lines already shown and appends the rest. It assumes
-                ' the file only grows: earlier lines that are edited are not re-read, and a
-                ' shortened file adds nothing.
-                newLine = reader.ReadLine()
-            Next
+            ' A file that was deleted or can't be read is recorded in the tmp log, and the lines
+            ' already shown stay.
+            Try
+                ' Opened with FileShare.ReadWrite, so a program that still has the log open for
+                ' writing doesn't stop it being read.
+                Using reader As New System.IO.StreamReader(New System.IO.FileStream(logFileName,
+                        IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite))
+                    ' go to the first line of change
+                    For iter = 0 To lineNumber - 1
+                        ' This skips the lineNumber lines already shown and appends the rest. It assumes
+                        ' the file only grows: earlier lines that are edited are not re-read, and a
+                        ' shortened file adds nothing.
+                        newLine = reader.ReadLine()
+                    Next
 
-            ' Read each line and add it to the list box
-            Do Until reader.Peek = -1
-                newLine = reader.ReadLine()
-                logDataList.Items.Add(newLine)
-                lineNumber = lineNumber + 1
-            Loop
+                    ' Read each line and add it to the list box
+                    Do Until reader.Peek = -1
+                        newLine = reader.ReadLine()
+                        logDataList.Items.Add(newLine)
+                        lineNumber = lineNumber + 1
+                    Loop
 
-            ' Select the last line
-            If (logDataList.Items.Count > 0) Then
-                ' Selecting the last item keeps the newest line in view.
-                logDataList.SelectedIndex = (logDataList.Items.Count - 1)
-            End If
-            reader.Close()
-            getFileAttrib_Modify()
+                    ' Select the last line
+                    If (logDataList.Items.Count > 0) Then
+                        ' Selecting the last item keeps the newest line in view.
+                        logDataList.SelectedIndex = (logDataList.Items.Count - 1)
+                    End If
+                End Using
+                getFileAttrib_Modify()
+            Catch ex As Exception
+                updateTmpLogFile(ex.Message)
+            End Try
             fileChanged = False
         End If
     End Sub
@@ -362,7 +371,8 @@ Public Class satinMain
 
             ' .................................................................................
             ' # 2 <Display all lines from file>
-            Dim reader As New System.IO.StreamReader(logFileName)
+            Dim reader As New System.IO.StreamReader(New System.IO.FileStream(logFileName,
+                IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite))
             rootPath = System.IO.Path.GetDirectoryName(logFileName)
             fileName = System.IO.Path.GetFileName(logFileName)
 

@@ -61,6 +61,15 @@ Public Class FormTests
                    End Function)
         Assert.Equal(IO.File.ReadAllLines(file), Lines())
         Assert.Equal(4, form.logDataList.SelectedIndex)
+
+        ' A change reported for a file that is then deleted keeps the lines shown, past the next tick.
+        IO.File.Delete(file)
+        form.logFileOnChanged(Nothing, Nothing)
+        Dim afterTick As DateTime = DateTime.Now.AddSeconds(4)
+        Do While DateTime.Now < afterTick
+            Application.DoEvents()
+        Loop
+        Assert.Equal(5, form.logDataList.Items.Count)
     End Sub
 
     <Fact>
