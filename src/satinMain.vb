@@ -373,7 +373,7 @@ Public Class satinMain
             ' # 2 <Display all lines from file>
             Dim reader As New System.IO.StreamReader(New System.IO.FileStream(logFileName,
                 IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite))
-            rootPath = System.IO.Path.GetDirectoryName(logFileName)
+            rootPath = System.IO.Path.GetDirectoryName(System.IO.Path.GetFullPath(logFileName))
             fileName = System.IO.Path.GetFileName(logFileName)
 
             ' Read each line and add it to the list box

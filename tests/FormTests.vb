@@ -32,6 +32,12 @@ Public Class FormTests
         Assert.Equal(2, form.logDataList.SelectedIndex)
         Assert.Equal(file, form.Text)
         Assert.Equal("3 Year/s ago", form.ToolStripTextBox1.Text)
+
+        ' A name without a folder is a file in the working folder.
+        form.logDataList.Items.Clear()
+        form.getFileNames("log=view.log")
+        form.openLogFile()
+        Assert.Equal(IO.File.ReadAllLines(file), Lines())
     End Sub
 
     <Fact>
