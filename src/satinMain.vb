@@ -152,6 +152,8 @@ Public Class satinMain
         Dim iter As Integer
 
         If fileChanged = True Then
+            ' Reset before reading, so a change reported during the read is read at the next tick.
+            fileChanged = False
             ' A file that was deleted or can't be read is recorded in the tmp log, and the lines
             ' already shown stay.
             Try
@@ -184,7 +186,6 @@ Public Class satinMain
             Catch ex As Exception
                 updateTmpLogFile(ex.Message)
             End Try
-            fileChanged = False
         End If
     End Sub
 
