@@ -18,6 +18,7 @@ Public Class satinMain
     Dim lineNumber As Integer = 0
     Dim configFile As String = "satin-log-viewer-config.txt"
     Dim cfgFileName As String = "FileName"
+    Dim myWatcher As IO.FileSystemWatcher
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' ....................................................................................................
@@ -360,7 +361,6 @@ Public Class satinMain
         Dim rootPath As String
         Dim fileName As String
         Dim newLine As String
-        Dim myWatcher As IO.FileSystemWatcher
 
         ' .....................................................................................
         ' # 1 <Check if FILE exists?>
@@ -391,6 +391,10 @@ Public Class satinMain
 
             ' .................................................................................
             ' # 3 <Start a timer to check for changes every N Seconds>
+            ' The watcher of the file shown before is disposed, so it stops reporting its changes.
+            If (myWatcher IsNot Nothing) Then
+                myWatcher.Dispose()
+            End If
             myWatcher = New IO.FileSystemWatcher(rootPath)
 
             AddHandler myWatcher.Changed,
