@@ -426,33 +426,33 @@ Public Class satinMain
         ' advance while the file is idle.
         Dim currentTime As DateTime = DateTime.Now
         Dim changedTime As DateTime = IO.File.GetLastWriteTime(logFileName)
+        Dim elapsed As TimeSpan = currentTime - changedTime
         Dim timeIn As Integer
         Dim timeStr As String = ""
 
-        ' Fields are compared from the year down and the first positive difference wins, so this
-        ' is not the elapsed time. Changed at 10:59:50 and read at 11:00:10 shows "1 Hour/s ago".
-        ' If every field matches, timeStr stays empty and the box is cleared.
-        timeIn = currentTime.Year - changedTime.Year
+        ' The elapsed time is shown in its largest whole unit, a year counted as 365 days and a
+        ' month as 30. Under one second, timeStr stays empty and the box is cleared.
+        timeIn = elapsed.Days \ 365
         If (timeIn > 0) Then
             timeStr = timeIn.ToString() + " Year/s ago"
         Else
-            timeIn = currentTime.Month - changedTime.Month
+            timeIn = elapsed.Days \ 30
             If (timeIn > 0) Then
                 timeStr = timeIn.ToString() + " Month/s ago"
             Else
-                timeIn = currentTime.Day - changedTime.Day
+                timeIn = elapsed.Days
                 If (timeIn > 0) Then
                     timeStr = timeIn.ToString() + " Day/s ago"
                 Else
-                    timeIn = currentTime.Hour - changedTime.Hour
+                    timeIn = elapsed.Hours
                     If (timeIn > 0) Then
                         timeStr = timeIn.ToString() + " Hour/s ago"
                     Else
-                        timeIn = currentTime.Minute - changedTime.Minute
+                        timeIn = elapsed.Minutes
                         If (timeIn > 0) Then
                             timeStr = timeIn.ToString() + " Minute/s ago"
                         Else
-                            timeIn = currentTime.Second - changedTime.Second
+                            timeIn = elapsed.Seconds
                             If (timeIn > 0) Then
                                 timeStr = timeIn.ToString() + " Second/s ago"
                             End If
