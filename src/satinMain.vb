@@ -206,7 +206,7 @@ Public Class satinMain
 
         lineLength = args.Length
         For i = 0 To lineLength - 1
-            If (args(i) = "=") Then
+            If (args(i) = "=" AndAlso equalFound = 0) Then
                 equalFound = 1
             Else
                 If (equalFound = 0) Then
