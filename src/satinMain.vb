@@ -20,7 +20,7 @@ Public Class satinMain
     Dim cfgFileName As String = "FileName"
     Dim myWatcher As IO.FileSystemWatcher
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub satinMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' ....................................................................................................
         ' Initialisations
         lineNumber = 0

@@ -1,5 +1,5 @@
 ' The built satinlogviewer1.exe, started under mono in a temp working folder and driven with xdotool,
-' for the jobs that run through Form1_Load, a modal dialog or the keyboard.
+' for the jobs that run through satinMain_Load, a modal dialog or the keyboard.
 Public Class AppTests
     Implements IDisposable
 
