@@ -495,8 +495,7 @@ Public Class satinMain
         Dim logFile As System.IO.StreamWriter
         ' build the log data IAW format "<date> <program name> <parameters given>"
         Dim localTime As DateTime = DateTime.Now
-        ' This local hides the logData field, so the startup entry is left unchanged.
-        Dim logData As String = localTime.Year.ToString() + "-" +
+        Dim tmpLogData As String = localTime.Year.ToString() + "-" +
                                 localTime.Month.ToString() + "-" +
                                 localTime.Day.ToString() + ":" +
                                 localTime.Hour.ToString() + ":" +
@@ -509,7 +508,7 @@ Public Class satinMain
             ' Try opening the tmp log file
             logFile = My.Computer.FileSystem.OpenTextFileWriter(tmpLogName, True)
             ' Write the log message
-            logFile.WriteLine(logData)
+            logFile.WriteLine(tmpLogData)
             logFile.Close()
         Catch ex As Exception
 
