@@ -140,7 +140,7 @@ Public Class satinMain
     '   Purpose         :   marks the log file as changed
     '   Inputs          :   None
     ' ####################################################################################################
-    Public Sub logFileOnChanged(ByVal [source] As Object, ByVal e As System.IO.FileSystemEventArgs)
+    Public Sub logFileOnChanged(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
         fileChanged = True
     End Sub
 
